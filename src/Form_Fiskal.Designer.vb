@@ -444,6 +444,7 @@ Partial Class Form_Fiskal
         Me.TSP1.Size = New System.Drawing.Size(100, 23)
         Me.TSP1.Style = System.Windows.Forms.ProgressBarStyle.Marquee
         Me.TSP1.Visible = False
+        Me.SS_Dolny.Items.Add(Me.TSP1)
         '
         'Timer_Wykonaj
         '
