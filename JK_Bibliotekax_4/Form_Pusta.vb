@@ -47,7 +47,7 @@ Public Class Form_Pusta
     ''' <summary>Opens the options window normal and on screen, whatever size and place it was given.</summary>
     Private Sub TSMI_Parametry_Click(sender As Object, e As EventArgs) Handles TSMI_Parametry.Click
         _Form_Opcje.WindowState = FormWindowState.Normal
-        _Form_Opcje.StartPosition = FormStartPosition.CenterParent
+        _Form_Opcje.StartPosition = FormStartPosition.CenterScreen
         _Form_Opcje.Size = New Size(700, 350)
         _Form_Opcje.Wczytaj()
         If _Form_Opcje.ShowDialog(Me) = DialogResult.OK Then _Form_Opcje.Zapisz()
