@@ -41,7 +41,6 @@ Public Class Fiskalizacja
     <InlineData("Tak", 2)>
     <InlineData("Nie", 1)>
     Sub Podmiana_operatora(Podmien As String, Operator_Po As Integer)
-        Start()
         Rejestr_Zapisz("Podmien operatora na ostatnio modyfikującego - Tak, pozostaw operatora ustawionego w nakładce - Nie", Podmien)
         Start()
         Uruchom()
