@@ -263,7 +263,7 @@ Public Class Form_Fiskal
         Rejestr_Zapisz("Interwal", NumericUpDown1.Value.ToString, False)
     End Sub
 
-    Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer_Czas_Do.Tick
+    Private Sub Timer_Czas_Do_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer_Czas_Do.Tick
         Label_kolejne.Text = "Kojejne drukowanie za " & __czas & " sekund."
         __czas = __czas - 1
         Label_kolejne.Refresh()
@@ -311,7 +311,7 @@ Public Class Form_Fiskal
     ''' <summary>
     ''' A minimised window is hidden. Only a double-click on the tray icon brings it back.
     ''' </summary>
-    Private Sub Form1_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
+    Private Sub Form_Fiskal_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
         If Me.WindowState = FormWindowState.Minimized Then
             Me.Hide()
         End If
