@@ -152,18 +152,18 @@ Public Class Form_Fiskal
         Form_Status_Dodaj_Opis_Debug("#SWczytywanie danych (wczytaj_dane) filtr: (" & filtr_dokumentow & ")...", False, "", False)
         ' The status column reads 'F' when fiscalised and '#' when TrN_FiskalnaErr is set,
         ' followed by TrN_StatusString. A fiscalised receipt with an error starts "F #   ".
-        Dim tt As DataTable = Module_JK_Tabele.Tabela_Select("TrN_NumerPelny, (case when TrN_Fiskalna=1 then 'F' else ' ' end + ' ' + case when (NOT (CDN.TraNag.TrN_FiskalnaErr IS NULL)) then '#' else ' ' end + '   ' + ISNULL(CDN.TraNag.TrN_StatusString, '')) as TrN_StatusString, TrN_DataDok, TrN_MagZrdId, TrN_RazemBrutto , CDN.Magazyny.Mag_Symbol ", "CDN.TraNag INNER JOIN CDN.Magazyny ON CDN.TraNag.TrN_MagZrdId = CDN.Magazyny.Mag_MagId", filtr_dokumentow, "", False, 0)
+        Dim Tabela As DataTable = Module_JK_Tabele.Tabela_Select("TrN_NumerPelny, (case when TrN_Fiskalna=1 then 'F' else ' ' end + ' ' + case when (NOT (CDN.TraNag.TrN_FiskalnaErr IS NULL)) then '#' else ' ' end + '   ' + ISNULL(CDN.TraNag.TrN_StatusString, '')) as TrN_StatusString, TrN_DataDok, TrN_MagZrdId, TrN_RazemBrutto , CDN.Magazyny.Mag_Symbol ", "CDN.TraNag INNER JOIN CDN.Magazyny ON CDN.TraNag.TrN_MagZrdId = CDN.Magazyny.Mag_MagId", filtr_dokumentow, "", False, 0)
         Form_Status_Dodaj_Opis_Debug("#SPo wczytywaniu danych (wczytaj_dane).", False, "", False)
 
-        If Not IsNothing(tt) Then
-            Form_Status_Dodaj_Opis_Debug("#SIlość pozycji: " & tt.Rows.Count, False, "", False)
+        If Not IsNothing(Tabela) Then
+            Form_Status_Dodaj_Opis_Debug("#SIlość pozycji: " & Tabela.Rows.Count, False, "", False)
         End If
 
         DGV_DOK_Paragon.AutoGenerateColumns = False
 
         ' The grid keeps its previous rows whenever _Bledy_Ostatni_Komunikat is not empty.
         If _Bledy_Ostatni_Komunikat = "" Then
-            DGV_DOK_Paragon.DataSource = tt
+            DGV_DOK_Paragon.DataSource = Tabela
         End If
 
         DGV_DOK_Paragon.Visible = True
