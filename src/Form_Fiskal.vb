@@ -111,7 +111,6 @@ Public Class Form_Fiskal
         DGV_DOK_Paragon.Visible = False
         Panel2.Refresh()
 
-        Dim __stary_status_w_pasku_statusu = TSL_Status.Text
         Me.Refresh()
 
         TSP1.Visible = True
